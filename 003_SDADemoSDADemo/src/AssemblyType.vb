@@ -1,0 +1,9 @@
+''' <summary>
+''' Kind of assembly
+''' </summary>
+''' <remarks>Typ assembly
+''' </remarks>
+Public Enum AssemblyType
+    Application
+    ClassLibrary
+End Enum

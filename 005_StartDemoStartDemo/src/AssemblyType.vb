@@ -1,0 +1,4 @@
+Public Enum AssemblyType
+    Application
+    ClassLibrary
+End Enum

@@ -1,0 +1,4 @@
+Public Enum FileKindOfVersionControl
+    ByCreatedDate
+    ByModifyDate
+End Enum
