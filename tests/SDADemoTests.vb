@@ -121,4 +121,21 @@ Public Class SDADemoTests
         Next
         Assert.Equal("Don't exist configuration file!", Assert.Throws(Of Exception)(Sub() oConfig.LoadFile(strFile & ".none", False)).Message)
     End Sub
+    ' Job 16: the version and the licence from licence.txt beside the program, else the built-in terms.
+    <Fact>
+    Public Sub AboutShowsVersionAndLicence()
+        Dim strLicence As String = Path.Combine(Application.StartupPath, "licence.txt")
+        Using f As New AboutProgram()
+            Assert.Equal("Verze: " & Application.ProductVersion, f.lblVersion.Text)
+            Assert.StartsWith("Licenční podmínky (zkrácená verze)", f.txtLicence.Text)
+        End Using
+        File.WriteAllText(strLicence, "Vlastní licence")
+        Try
+            Using f As New AboutProgram()
+                Assert.Equal("Vlastní licence", f.txtLicence.Text)
+            End Using
+        Finally
+            File.Delete(strLicence)
+        End Try
+    End Sub
 End Class
