@@ -138,4 +138,22 @@ Public Class SDADemoTests
             File.Delete(strLicence)
         End Try
     End Sub
+    ' Job 15: the shell's folder browser (its stand-in) fills the network storage box.
+    <Fact>
+    Public Sub FindNetworkStoragePathUsesFolderBrowser()
+        Using f As DataConfigurationForm = Open()
+            f.txtConfigurationFile.Text = WriteConfig(Paths.NewFolder(), "<Configuration />")
+            f.tbcConfiguration.SelectedTab = f.tbpConfigurationFile
+            Environment.SetEnvironmentVariable("SHELL_BROWSE_FOLDER", "/srv/update")
+            Try
+                f.btnFindNetworkStoragePath.PerformClick()
+                Assert.Equal("/srv/update", f.txtNetworkStorage.Text)
+                Assert.True(f.bttSave.Enabled)
+            Finally
+                Environment.SetEnvironmentVariable("SHELL_BROWSE_FOLDER", Nothing)
+            End Try
+            f.btnFindNetworkStoragePath.PerformClick()
+            Assert.Equal("/srv/update", f.txtNetworkStorage.Text)
+        End Using
+    End Sub
 End Class

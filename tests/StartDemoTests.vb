@@ -1,6 +1,12 @@
 Imports StartDemo.StartDemo
 
 Public Class StartDemoTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>A folder with the launcher and what it starts, as it is installed.</summary>
     Private Shared Function Install() As String
         Dim strDir As String = Paths.NewFolder()
@@ -56,5 +62,42 @@ Public Class StartDemoTests
         Assert.Equal(String.Empty, oArgs.ReturnArguments(1, 0))
         Assert.Equal(0, New CommandLineArguments("   ").ArgumentsCount)
         Assert.Equal("Invalid command line arguments!", Assert.Throws(Of Exception)(Function() New CommandLineArguments("a ""b c")).Message)
+    End Sub
+    ' Job 20: the configuration window shows the values, Najít fills the box, Uložit applies them,
+    ' Zavřít discards them.
+    <Fact>
+    Public Sub ConfigurationFormSavesOrDiscards()
+        Dim oConfig As New ConfigurationFile()
+        oConfig.NetworkStorageDirectory = "/old"
+        oConfig.SeekNetworkStorage = False
+        Using f As New ConfigurationForm()
+            f.ConfigFile = oConfig
+            f.Show()
+            Assert.Equal("/old", f.txtNetworkStorage.Text)
+            Assert.False(f.chkSeek.Checked)
+            Environment.SetEnvironmentVariable("SHELL_BROWSE_FOLDER", "/srv/update")
+            Try
+                f.btnFind.PerformClick()
+            Finally
+                Environment.SetEnvironmentVariable("SHELL_BROWSE_FOLDER", Nothing)
+            End Try
+            Assert.Equal("/srv/update", f.txtNetworkStorage.Text)
+            f.chkSeek.Checked = True
+            f.bttSave.PerformClick()
+            Assert.False(f.Visible)
+        End Using
+        Assert.Equal("/srv/update", oConfig.NetworkStorageDirectory)
+        Assert.True(oConfig.SeekNetworkStorage)
+
+        Using f As New ConfigurationForm()
+            f.ConfigFile = oConfig
+            f.Show()
+            f.txtNetworkStorage.Text = "/other"
+            f.chkSeek.Checked = False
+            f.bttClose.PerformClick()
+            Assert.False(f.Visible)
+        End Using
+        Assert.Equal("/srv/update", oConfig.NetworkStorageDirectory)
+        Assert.True(oConfig.SeekNetworkStorage)
     End Sub
 End Class
