@@ -1462,7 +1462,9 @@ Public Class DataConfigurationForm
                 ' Binding happens only after all rows are added and accepted. The table name
                 ' "UpdatingFiles" given here must match the name set in CreateFilesTable.
                 dgrFiles.SetDataBinding(oDS, "UpdatingFiles")
-                If (dgrFiles.CurrentRowIndex >= 0) Then
+                ' A current row exists only when the table has rows; Mono's DataGrid reports
+                ' row 0 for an empty table, where .NET reports -1.
+                If (oFiles.Rows.Count > 0) Then
                     ' bModifyByUser is False at this point, so the row is shown without being
                     ' marked as changed.
                     ShowActualFilesRow(bModifyByUser)

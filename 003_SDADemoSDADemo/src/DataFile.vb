@@ -245,9 +245,9 @@ Public NotInheritable Class DataFile
         oData = Nothing
         oData = New DataSet
 
-        oStringKey = "PLACEHOLDER_KEY_0123456789ABCDEF"
+        oStringKey = "REPLACE_WITH_32_CHAR_KEY_0000000"
         DESkeyArray = System.Text.ASCIIEncoding.ASCII.GetBytes(oStringKey)
-        oStringKey = "PLACEHOLDER_IV__0123456789ABCDEF"
+        oStringKey = "REPLACE_WITH_32_CHAR_IV_00000000"
         DESIVArray = System.Text.ASCIIEncoding.ASCII.GetBytes(oStringKey)
 
         SetStartValues()
