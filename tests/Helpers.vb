@@ -126,11 +126,12 @@ Friend Class Child
 
     Public ReadOnly Process As Process
 
-    Public Sub New(ByVal strExe As String, ByVal strArguments As String, Optional ByVal strWorkDir As String = Nothing)
+    Public Sub New(ByVal strExe As String, ByVal strArguments As String, Optional ByVal strWindir As String = Nothing)
         Dim oInfo As New ProcessStartInfo("mono", """" & strExe & """ " & strArguments)
         oInfo.UseShellExecute = False
-        oInfo.WorkingDirectory = If(strWorkDir, Path.GetDirectoryName(strExe))
-        oInfo.EnvironmentVariables("MONO_IOMAP") = "all"
+        oInfo.WorkingDirectory = Path.GetDirectoryName(strExe)
+        oInfo.Environment("MONO_IOMAP") = "all"
+        If strWindir IsNot Nothing Then oInfo.Environment("WINDIR") = strWindir
         Process = Process.Start(oInfo)
     End Sub
 

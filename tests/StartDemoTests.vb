@@ -10,20 +10,163 @@ Public Class StartDemoTests
     ''' <summary>A folder with the launcher and what it starts, as it is installed.</summary>
     Private Shared Function Install() As String
         Dim strDir As String = Paths.NewFolder()
-        For Each strFile As String In {"StartDemo.exe", "TestEXE.exe", "TestDLL.dll", "RenbeRia.Directory.dll"}
+        For Each strFile As String In {"StartDemo.exe", "TestEXE.exe", "TestDLL.dll", "RenbeRia.Directory.dll", "libkernel32.so"}
             File.Copy(Path.Combine(Paths.Bin, strFile), Path.Combine(strDir, strFile))
         Next
         Return strDir
     End Function
 
-    ' Job 19: without start.config the launcher shows its error and ends.
-    <Fact>
-    Public Sub MissingConfigurationShowsErrorAndEnds()
+    ''' <summary>An installed launcher with its start.config and start.dat.</summary>
+    Private Shared Function Install(ByVal strStorage As String, ByVal oParameters As Dictionary(Of String, Object), ParamArray aFiles As Object()()) As String
         Dim strDir As String = Install()
-        Using oChild As New Child(Path.Combine(strDir, "StartDemo.exe"), "")
-            Child.Click("^Zav.*t$")
-            Assert.Contains("Don't exist configuration file!", Child.MessageText("Error"))
+        File.WriteAllText(Path.Combine(strDir, "start.config"), "<Configuration><NetworkStorageDirectory>" & strStorage & "</NetworkStorageDirectory><SeekNetworkStorage>" & (strStorage <> String.Empty).ToString() & "</SeekNetworkStorage></Configuration>")
+        StartDat.Write(Path.Combine(strDir, "start.dat"), oParameters, aFiles)
+        Return strDir
+    End Function
+
+    ''' <summary>start.dat values that start TestEXE with the arguments and "/p".</summary>
+    Private Shared Function Exe(ParamArray aMore As Object()) As Dictionary(Of String, Object)
+        Dim oParameters As New Dictionary(Of String, Object) From {
+            {"StartAssembly", "TestEXE.exe"}, {"UsingCommandlineArguments", True}, {"AssemblyParameters", "/p"},
+            {"AlertForStopActualization", ""}, {"AlertForNotExistUpdatingDirectory", "nodir {0}"}, {"AlertForNotGACRegistration", "noreg {0}"}}
+        For i As Integer = 0 To aMore.Length - 1 Step 2
+            oParameters(CStr(aMore(i))) = aMore(i + 1)
+        Next
+        Return oParameters
+    End Function
+
+    ''' <summary>Runs the launcher past its demo window.</summary>
+    Private Shared Function Run(ByVal strDir As String, ByVal strArguments As String, Optional ByVal strWindir As String = Nothing) As Child
+        Dim oChild As New Child(Path.Combine(strDir, "StartDemo.exe"), strArguments, strWindir)
+        Child.WaitWindow("^Informace k demo verzi$")
+        Child.Click("^Zav.*t$")
+        Return oChild
+    End Function
+
+    ''' <summary>Checks that TestEXE or TestDLL shows these parameters, then closes it.</summary>
+    Private Shared Sub Shows(ByVal strParameters As String)
+        Child.WaitWindow("^Testovac")
+        Assert.Equal(strParameters, Child.Name(Child.WaitWindow("^" & strParameters)))
+        Child.Click("^Zav.*t$")
+    End Sub
+
+    Private Shared Sub Fails(ByVal oChild As Child, ByVal strCaption As String, ByVal strText As String)
+        Dim strMsg As String = Child.MessageText(strCaption)
+        Assert.Contains(strText, strMsg)
+        Child.Click("^OK$")
+        Assert.True(oChild.Ended())
+    End Sub
+
+    ' Job 19: without start.config, or with a start.dat that can't be read, the launcher shows
+    ' its error and ends.
+    <Fact>
+    Public Sub MissingOrBadFilesShowErrorAndEnd()
+        Dim strDir As String = Install()
+        Using oChild As Child = Run(strDir, "")
+            Fails(oChild, "Error", "Don't exist configuration file!")
+        End Using
+        strDir = Install("", Exe("Colour", "red"))
+        Using oChild As Child = Run(strDir, "")
+            Fails(oChild, "Error", "Bad format of data file!")
+        End Using
+        File.Delete(Path.Combine(strDir, "start.dat"))
+        Using oChild As Child = Run(strDir, "")
+            Fails(oChild, "Error", "start.dat")
+        End Using
+    End Sub
+
+    ' Job 21: the splash window takes the size of its picture.
+    <Fact>
+    Public Sub SplashTakesPictureSize()
+        Using f As New SplashWindow()
+            f.BackgroundImage = New Bitmap(120, 90)
+            Assert.Equal(New Size(120, 90), f.Size)
+        End Using
+    End Sub
+
+    ' Job 22: a missing storage folder; start.dat updated from the storage and read again.
+    <Fact>
+    Public Sub UpdatesDataFileFromStorage()
+        Using oChild As Child = Run(Install("/none/storage", Exe()), "")
+            Fails(oChild, "Error", "nodir /none/storage")
+        End Using
+        Dim strStorage As String = Paths.NewFolder()
+        StartDat.Write(Path.Combine(strStorage, "start.dat"), Exe("AssemblyParameters", "/fromstorage", "UpdatingAllFiles", False))
+        Dim strDir As String = Install(strStorage, Exe("UpdatingAllFiles", False))
+        Using oChild As Child = Run(strDir, "")
+            Shows("/fromstorage")
+        End Using
+        Assert.Equal(File.ReadAllBytes(Path.Combine(strStorage, "start.dat")), File.ReadAllBytes(Path.Combine(strDir, "start.dat")))
+    End Sub
+
+    ' Job 22: the whole storage tree, a file only when newer, never start.config or start.dat.
+    <Fact>
+    Public Sub UpdatesAllFilesFromStorage()
+        Dim strStorage As String = Paths.NewFolder()
+        Directory.CreateDirectory(Path.Combine(strStorage, "sub"))
+        For Each strFile As String In {"new.txt", "old.txt", "sub/deep.txt", "start.config", "start.dat"}
+            File.WriteAllText(Path.Combine(strStorage, strFile), "storage")
+        Next
+        File.SetLastWriteTime(Path.Combine(strStorage, "old.txt"), DateTime.Now.AddDays(-1))
+        Dim strDir As String = Install(strStorage, Exe("UpdatingDataFile", False, "GlobalKindOfVersionControl", 1))
+        File.WriteAllText(Path.Combine(strDir, "old.txt"), "local")
+        Dim strConfig As String = File.ReadAllText(Path.Combine(strDir, "start.config"))
+        Using oChild As Child = Run(strDir, "")
+            Shows("/p")
+        End Using
+        Assert.Equal("storage", File.ReadAllText(Path.Combine(strDir, "new.txt")))
+        Assert.Equal("storage", File.ReadAllText(Path.Combine(strDir, "sub", "deep.txt")))
+        Assert.Equal("local", File.ReadAllText(Path.Combine(strDir, "old.txt")))
+        Assert.Equal(strConfig, File.ReadAllText(Path.Combine(strDir, "start.config")))
+        Assert.NotEqual("storage", File.ReadAllText(Path.Combine(strDir, "start.dat")))
+    End Sub
+
+    ' Job 22: the listed files, copied to the folder or installed into the GAC.
+    <Fact>
+    Public Sub UpdatesListedFiles()
+        Dim strStorage As String = Paths.NewFolder()
+        File.WriteAllText(Path.Combine(strStorage, "lib.txt"), "storage")
+        File.WriteAllText(Path.Combine(strStorage, "gac.dll"), "storage")
+        Dim strWindows As String = Paths.NewFolder()
+        Directory.CreateDirectory(Path.Combine(strWindows, "Assembly"))
+        Dim strDir As String = Install(strStorage, Exe("UpdatingDataFile", False, "UpdatingAllFiles", False), {"lib.txt", True, False, 1}, {"gac.dll", False, True, 1})
+        Using oChild As Child = Run(strDir, "", strWindows)
+            Fails(oChild, "Error", "noreg " & strStorage)
+        End Using
+        Assert.Equal("storage", File.ReadAllText(Path.Combine(strDir, "lib.txt")))
+    End Sub
+
+    ' Job 23: with searching off the launcher warns, then starts the program.
+    <Fact>
+    Public Sub SearchingOffWarns()
+        Using oChild As Child = Run(Install("", Exe("AlertForStopActualization", "stop")), "")
+            Assert.Contains("stop", Child.MessageText("Warning"))
             Child.Click("^OK$")
+            Shows("/p")
+        End Using
+    End Sub
+
+    ' Job 24: TestEXE gets the launcher's arguments less -c, then AssemblyParameters.
+    <Fact>
+    Public Sub LaunchesExeWithArguments()
+        Using oChild As Child = Run(Install("", Exe()), "-c one two")
+            Child.WaitWindow("^Konfigurace spu")
+            Child.Click("^Zav.*t$")
+            Shows("one two /p")
+        End Using
+    End Sub
+
+    ' Job 25: TestDLL's class is created and Start(arguments) or Start() called.
+    <Fact>
+    Public Sub LaunchesDllClass()
+        Dim strDir As String = Install("", Exe("StartAssemblyType", 1, "StartAssembly", "TestDLL.dll", "StartingClass", "TestDLL.TestStartClass", "AssemblyParameters", ""))
+        Using oChild As Child = Run(strDir, "x y")
+            Shows("x y ")
+            Assert.True(oChild.Ended())
+        End Using
+        Using oChild As Child = Run(strDir, "")
+            Child.WaitWindow("^Testovac")
+            Child.Click("^Zav.*t$")
             Assert.True(oChild.Ended())
         End Using
     End Sub
