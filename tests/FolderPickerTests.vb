@@ -30,33 +30,19 @@ Public Class FolderPickerTests
     ' Job 2: TestStartClass as StartDemo calls it; Vybrat picks a folder, Zrušit keeps the box.
     <Fact>
     Public Sub TestDLLShowsParametersAndPicksFolder()
-        Dim strShown As String = Nothing, strStart As String = Nothing, strAfterCancel As String = Nothing
+        Dim strShown As String = Nothing, strStart As String = Nothing, strAfterCancel As String = Nothing, strResult As String = Nothing
+        Dim oSelect As Action(Of Form) = Sub(f) f.BeginInvoke(New Action(Sub() Answers.Press(f, "Vybrat")))
         Dim oAnswers As Answers = New Answers().Add("Testovací formulář", Sub(f)
                 strShown = Answers.Find(Of TextBox)(f, "txtParameters").Text
                 Answers.Find(Of TextBox)(f, "txtDirectory").Text = "C/Data"
-                f.BeginInvoke(New Action(Sub() Answers.Press(f, "Vybrat")))
+                oSelect(f)
             End Sub).Add(Title, Sub(f)
                 strStart = Tree(f).SelectedNode.Text
-                Tree(f).SelectedNode = Node(Tree(f).Nodes, "Temp")
-                Answers.Press(f, "Vybrat")
-            End Sub).Add("Testovací formulář", Sub(f) Answers.Press(f, "Zavřít")).Start()
-        Dim oStart As TestDLL.IStart = New TestDLL.TestStartClass()
-        oStart.Start("-x ""a b""")
-        Assert.True(oAnswers.Done)
-        Assert.Equal("-x ""a b""", strShown)
-        Assert.Equal("Data", strStart)
-
-        Dim strResult As String = Nothing
-        oAnswers = New Answers().Add("Testovací formulář", Sub(f)
-                strShown = Answers.Find(Of TextBox)(f, "txtParameters").Text
-                Answers.Find(Of TextBox)(f, "txtDirectory").Text = "C/Data"
-                f.BeginInvoke(New Action(Sub() Answers.Press(f, "Vybrat")))
-            End Sub).Add(Title, Sub(f)
                 Tree(f).SelectedNode = Node(Tree(f).Nodes, "Temp")
                 Answers.Press(f, "Zrušit")
             End Sub).Add("Testovací formulář", Sub(f)
                 strAfterCancel = Answers.Find(Of TextBox)(f, "txtDirectory").Text
-                f.BeginInvoke(New Action(Sub() Answers.Press(f, "Vybrat")))
+                oSelect(f)
             End Sub).Add(Title, Sub(f)
                 Tree(f).SelectedNode = Node(Tree(f).Nodes, "Windows")
                 Answers.Press(f, "Vybrat")
@@ -64,12 +50,23 @@ Public Class FolderPickerTests
                 strResult = Answers.Find(Of TextBox)(f, "txtDirectory").Text
                 Answers.Press(f, "Zavřít")
             End Sub).Start()
+        Dim oStart As TestDLL.IStart = New TestDLL.TestStartClass()
+        oStart.Start("-x ""a b""")
+        Assert.True(oAnswers.Done)
+        Assert.Equal("-x ""a b""", strShown)
+        Assert.Equal("Data", strStart)
+        Assert.Equal("C/Data", strAfterCancel)
+        Assert.Equal("C//Windows/", strResult)
+
+        oAnswers = New Answers().Add("Testovací formulář", Sub(f)
+                strShown = Answers.Find(Of TextBox)(f, "txtParameters").Text
+                Answers.Press(f, "Zavřít")
+            End Sub).Start()
         oStart.Start()
         Assert.True(oAnswers.Done)
         Assert.Equal(String.Empty, strShown)
-        Assert.Equal("C/Data", strAfterCancel)
-        Assert.Equal("C//Windows/", strResult)
     End Sub
+
     ' Jobs 3 and 4: a preset folder is selected; a chosen folder with a new name is created.
     <Fact>
     Public Sub SelectFolderPresetAndNewFolder()
