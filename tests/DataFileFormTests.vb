@@ -3,11 +3,7 @@ Imports SDADemo.SDADemo
 
 ''' <summary>SDADemo's data file jobs, through the form's own controls.</summary>
 Public Class DataFileFormTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Application.DoEvents()
-    End Sub
+    Inherits FormTests
 
     Friend Shared Function Parameters() As Dictionary(Of String, Object)
         Return New Dictionary(Of String, Object) From {

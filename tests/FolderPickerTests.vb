@@ -5,7 +5,7 @@ Imports RenbeRia.Directory
 ''' drive C:.
 ''' </summary>
 Public Class FolderPickerTests
-    Implements IDisposable
+    Inherits FormTests
 
     Private Const Title As String = "Výběr adresáře"
     Private ReadOnly strOldDirectory As String = Directory.GetCurrentDirectory()
@@ -14,8 +14,8 @@ Public Class FolderPickerTests
         Directory.SetCurrentDirectory(Paths.Stubs)
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Application.DoEvents()
+    Public Overrides Sub Dispose()
+        MyBase.Dispose()
         Directory.SetCurrentDirectory(strOldDirectory)
     End Sub
 
@@ -75,7 +75,7 @@ Public Class FolderPickerTests
         Dim oSelect As New SelectFolder()
         oSelect.FolderName = "C/Data/Reports"
         oSelect.CreateNewDirectory = True
-        Dim oAnswers As Answers = New Answers().Add("Výběr adresáře", Sub(f)
+        Dim oAnswers As Answers = New Answers().Add(Title, Sub(f)
                 strSelected = Tree(f).SelectedNode.FullPath
                 Tree(f).SelectedNode = Node(Tree(f).Nodes, "Temp")
                 Answers.Find(Of TextBox)(f, "txtNewDirectory").Text = strNew.Substring(7)
@@ -103,7 +103,7 @@ Public Class FolderPickerTests
             Dim strNew As String = "C/Temp/" & Guid.NewGuid().ToString("N")
             Dim oSelect As New SelectFolder()
             oSelect.FolderName = "C/Temp"
-            Dim oAnswers As Answers = New Answers().Add("Výběr adresáře", Sub(f)
+            Dim oAnswers As Answers = New Answers().Add(Title, Sub(f)
                     Answers.Find(Of TextBox)(f, "txtNewDirectory").Text = strNew.Substring(7)
                     f.BeginInvoke(New Action(Sub() Answers.Press(f, "Vybrat")))
                 End Sub).Message("Otázka", strAnswer).Start()

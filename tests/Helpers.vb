@@ -28,6 +28,18 @@ Friend Module Paths
 End Module
 
 ''' <summary>
+''' Tests that show forms in this process: after each test Mono is let destroy the windows of
+''' the forms it disposed, so that they don't cover the windows of a later test.
+''' </summary>
+Public MustInherit Class FormTests
+    Implements IDisposable
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        Application.DoEvents()
+    End Sub
+End Class
+
+''' <summary>
 ''' Answers the windows that a modal call opens in this process: each step waits for a visible
 ''' form with the given caption and acts on it. Forms still open after the time limit are closed,
 ''' so that a missing window fails the test instead of hanging it.

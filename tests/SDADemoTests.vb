@@ -1,12 +1,7 @@
 Imports SDADemo.SDADemo
 
 Public Class SDADemoTests
-    Implements IDisposable
-
-    ' Lets Mono destroy the windows of the forms a test disposed.
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Application.DoEvents()
-    End Sub
+    Inherits FormTests
 
     Private Const FormTitle As String = "Konfigurace datového a konfiguračního souboru - demo verze"
 

@@ -1,11 +1,7 @@
 Imports StartDemo.StartDemo
 
 Public Class StartDemoTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Application.DoEvents()
-    End Sub
+    Inherits FormTests
 
     ''' <summary>A folder with the launcher and what it starts, as it is installed.</summary>
     Private Shared Function Install() As String
