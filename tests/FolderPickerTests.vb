@@ -67,25 +67,40 @@ Public Class FolderPickerTests
         Assert.Equal(String.Empty, strShown)
     End Sub
 
-    ' Jobs 3 and 4: a preset folder is selected; a chosen folder with a new name is created.
+    ' Jobs 3 and 4: a folder three levels deep is preselected and returned, the dialog opens at
+    ' the given place; after a drive change a typed name is created on that drive.
     <Fact>
     Public Sub SelectFolderPresetAndNewFolder()
-        Dim strNew As String = "C/Temp/" & Guid.NewGuid().ToString("N")
+        Dim strName As String = Guid.NewGuid().ToString("N")
         Dim strSelected As String = Nothing
+        Dim oLocation As Point
+        Directory.CreateDirectory("D")
         Dim oSelect As New SelectFolder()
-        oSelect.FolderName = "C/Data/Reports"
-        oSelect.CreateNewDirectory = True
-        Dim oAnswers As Answers = New Answers().Add(Title, Sub(f)
-                strSelected = Tree(f).SelectedNode.FullPath
-                Tree(f).SelectedNode = Node(Tree(f).Nodes, "Temp")
-                Answers.Find(Of TextBox)(f, "txtNewDirectory").Text = strNew.Substring(7)
-                Answers.Press(f, "Vybrat")
-            End Sub).Start()
-        Assert.Equal(DialogResult.OK, oSelect.ShowSelectFolder())
-        Assert.Equal("Data\Reports", strSelected)
-        Assert.Equal("C//Temp/" & strNew.Substring(7), oSelect.FolderName)
-        Assert.True(Directory.Exists(strNew))
-        Directory.Delete(strNew)
+        Try
+            oSelect.FolderName = "C/Data/Reports/2024"
+            oSelect.Location = New Point(200, 150)
+            oSelect.CreateNewDirectory = True
+            Dim oAnswers As Answers = New Answers().Add(Title, Sub(f)
+                    strSelected = Tree(f).SelectedNode.FullPath
+                    oLocation = f.Location
+                    Answers.Press(f, "Vybrat")
+                End Sub).Start()
+            Assert.Equal(DialogResult.OK, oSelect.ShowSelectFolder())
+            Assert.Equal("Data/Reports/2024", strSelected)
+            Assert.Equal(New Point(200, 150), oLocation)
+            Assert.Equal("C//Data/Reports/2024/", oSelect.FolderName)
+
+            oAnswers = New Answers().Add(Title, Sub(f)
+                    Answers.Find(Of Drivers)(f, "drvDrivers").SelectedValue = "D//"
+                    Answers.Find(Of TextBox)(f, "txtNewDirectory").Text = strName
+                    Answers.Press(f, "Vybrat")
+                End Sub).Start()
+            Assert.Equal(DialogResult.OK, oSelect.ShowSelectFolder())
+            Assert.Equal("D//" & strName, oSelect.FolderName)
+            Assert.True(Directory.Exists("D/" & strName))
+        Finally
+            Directory.Delete("D", True)
+        End Try
 
         ' A missing folder opens with nothing chosen.
         oSelect.FolderName = "C/None"
@@ -141,14 +156,13 @@ Public Class FolderPickerTests
     ' Job 6: the folder tree of a drive, lazy or whole, Value, DirectoryChange and the images.
     <Fact>
     Public Sub DirectoriesReadsTheDrive()
-        Using f As New Form()
-            Dim oDrivers As New Drivers()
-            Dim oDirs As New Directories()
-            f.Controls.AddRange(New Control() {oDrivers, oDirs})
+        Using f As New frmFolderSelector()
+            Dim oDrivers As Drivers = f.drvDrivers
+            Dim oDirs As Directories = f.dirDirectories
             f.Show()
+            oDirs.DriverControl = Nothing
             Assert.Equal("Interní chyba aplikace! Chybí objekt Driver!", Assert.Throws(Of Exception)(Sub() oDirs.Value = "C/Data").Message)
             oDirs.DriverControl = oDrivers
-            oDirs.PathSeparator = Driver.DirectorySeparator
             Dim intChanges As Integer = 0
             AddHandler oDirs.DirectoryChange, Sub() intChanges += 1
 
@@ -169,16 +183,18 @@ Public Class FolderPickerTests
             oData.Collapse()
             Assert.Equal(0, oData.ImageIndex)
 
-            oDirs.Value = "C/Data/Reports"
-            Assert.Equal("Reports", oTree.SelectedNode.Text)
-            Assert.Equal("C//Data/Reports/", oDirs.Value)
+            oDirs.Value = "C/Data/Reports/2024"
+            Assert.Equal("2024", oTree.SelectedNode.Text)
+            Assert.Equal("C//Data/Reports/2024/", oDirs.Value)
             Assert.True(intChanges > 0)
             oDirs.Value = String.Empty
-            Assert.Equal("Reports", oTree.SelectedNode.Text)
+            Assert.Equal("2024", oTree.SelectedNode.Text)
             Assert.Equal("Specifikovaný adresář neexistuje!", Assert.Throws(Of Exception)(Sub() oDirs.Value = "C/None").Message)
 
             oDirs.ReadAll = True
             oDirs.DataBind()
+            ' No folder selected: Value is the drive.
+            Assert.Equal("C//", oDirs.Value)
             Assert.Equal(7, oDirs.GetNodeCount(True))
             oDirs.ExpandAll()
             Assert.True(Node(oTree.Nodes, "Data").IsExpanded)

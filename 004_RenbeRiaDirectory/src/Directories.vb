@@ -220,6 +220,10 @@ Public Class Directories
 		Get
 			If (oDriverControl Is Nothing) Then
 				Return String.Empty
+			ElseIf (trvMain.SelectedNode Is Nothing) OrElse (trvMain.SelectedNode.TreeView Is Nothing) Then
+				' With no folder selected, or one no longer in the tree because DataBind read
+				' the drive again (after a drive change), this is the drive itself.
+				Return oDriverControl.SelectedValue
 			Else
 				' FullPath joins node texts with PathSeparator; with SelectedValue "C:\" and
 				' FullPath "Windows\System32" this returns "C:\Windows\System32\". A different
@@ -246,6 +250,12 @@ Public Class Directories
 							If (oChildNode Is Nothing) Then
 								oChildNode = GetNode(trvMain.Nodes, arrFolders(i))
 							Else
+								' In lazy mode the node is expanded before its children are
+								' looked up, so that expanding it later, when the found node is
+								' selected, does not read its children again.
+								If (Not (Me.bReadAll)) Then
+									oChildNode.Expand()
+								End If
 								oChildNode = GetNode(oChildNode.Nodes, arrFolders(i))
 								' In lazy mode a node below the first level may not have been
 								' read yet, so it is read one level on the way down for the

@@ -159,6 +159,7 @@ Public Class SelectFolder
 			Return oForm.Location
 		End Get
 		Set(ByVal Value As Point)
+			oForm.StartPosition = FormStartPosition.Manual
 			oForm.Location = Value
 		End Set
 	End Property

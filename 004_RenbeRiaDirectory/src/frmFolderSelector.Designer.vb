@@ -54,7 +54,7 @@ Partial Friend Class frmFolderSelector
 		Me.dirDirectories.ItemHeight = 16
 		Me.dirDirectories.Location = New System.Drawing.Point(8, 48)
 		Me.dirDirectories.Name = "dirDirectories"
-		Me.dirDirectories.PathSeparator = "\"
+		Me.dirDirectories.PathSeparator = Driver.DirectorySeparator
 		Me.dirDirectories.ReadAll = False
 		Me.dirDirectories.Scrollable = True
 		Me.dirDirectories.ShowLines = True
