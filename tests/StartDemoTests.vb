@@ -80,6 +80,18 @@ Public Class StartDemoTests
         End Using
     End Sub
 
+    ' Job 21: with a picture beside the launcher the splash is shown, then the program starts.
+    <Fact>
+    Public Sub SplashThenLaunch()
+        Dim strDir As String = Install("", Exe("PictureFileForSplashWindows", "splash.png"))
+        Using oPicture As New Bitmap(400, 300)
+            oPicture.Save(Path.Combine(strDir, "splash.png"), Imaging.ImageFormat.Png)
+        End Using
+        Using oChild As Child = Run(strDir, "")
+            Shows("/p")
+        End Using
+    End Sub
+
     ' Job 22: a missing storage folder; start.dat updated from the storage and read again.
     <Fact>
     Public Sub UpdatesDataFileFromStorage()
@@ -95,15 +107,17 @@ Public Class StartDemoTests
         Assert.Equal(File.ReadAllBytes(Path.Combine(strStorage, "start.dat")), File.ReadAllBytes(Path.Combine(strDir, "start.dat")))
     End Sub
 
-    ' Job 22: the whole storage tree, a file only when newer, never start.config or start.dat.
+    ' Job 22: the whole storage tree, a file only when newer, never start.config, start.dat or the
+    ' launcher itself.
     <Fact>
     Public Sub UpdatesAllFilesFromStorage()
         Dim strStorage As String = Paths.NewFolder()
         Directory.CreateDirectory(Path.Combine(strStorage, "sub"))
-        For Each strFile As String In {"new.txt", "old.txt", "sub/deep.txt", "start.config", "start.dat"}
+        For Each strFile As String In {"new.txt", "old.txt", "sub/deep.txt", "start.config", "start.dat", "StartDemo.exe"}
             File.WriteAllText(Path.Combine(strStorage, strFile), "storage")
         Next
         File.SetLastWriteTime(Path.Combine(strStorage, "old.txt"), DateTime.Now.AddDays(-1))
+        File.SetLastWriteTime(Path.Combine(strStorage, "StartDemo.exe"), DateTime.Now.AddDays(1))
         Dim strDir As String = Install(strStorage, Exe("UpdatingDataFile", False, "GlobalKindOfVersionControl", 1))
         File.WriteAllText(Path.Combine(strDir, "old.txt"), "local")
         Dim strConfig As String = File.ReadAllText(Path.Combine(strDir, "start.config"))
@@ -115,6 +129,7 @@ Public Class StartDemoTests
         Assert.Equal("local", File.ReadAllText(Path.Combine(strDir, "old.txt")))
         Assert.Equal(strConfig, File.ReadAllText(Path.Combine(strDir, "start.config")))
         Assert.NotEqual("storage", File.ReadAllText(Path.Combine(strDir, "start.dat")))
+        Assert.Equal(File.ReadAllBytes(Path.Combine(Paths.Bin, "StartDemo.exe")), File.ReadAllBytes(Path.Combine(strDir, "StartDemo.exe")))
     End Sub
 
     ' Job 22: the listed files, copied to the folder or installed into the GAC.

@@ -79,6 +79,7 @@ Module StartProgram
                 oSplash = New SplashWindow()
                 oSplash.BackgroundImage = Image.FromFile(strDemoDirectory & oDataFile.PictureFileForSplashWindow)
                 oSplash.Show()
+                Application.DoEvents()
             End If
 
             'Îáíîâëåíèå ôàéëà ïàðàìåòðîâ
@@ -184,10 +185,10 @@ Module StartProgram
 
     'Áåçîïàñíîå óêàçàíèå ïîëíîãî ïóòè ê äèðåêòîðèè
     Private Function FullPath(ByVal strWorkDirectory As String) As String
-        If strWorkDirectory.Trim.EndsWith("\") Then
+        If strWorkDirectory.Trim.EndsWith(System.IO.Path.DirectorySeparatorChar) Then
             Return strWorkDirectory
         ElseIf StrComp(strWorkDirectory.Trim, String.Empty) <> 0 Then
-            Return strWorkDirectory & "\"
+            Return strWorkDirectory & System.IO.Path.DirectorySeparatorChar
         Else : Return String.Empty
         End If
     End Function
