@@ -61,6 +61,13 @@ Public Class DataFileFormTests
             Assert.True(f.rbtCreateDateUpdatingFile.Checked And f.rbtDirectory.Checked)
             Assert.False(f.bttSave.Enabled)
 
+            ' A file with no files to update leaves nothing to delete.
+            Dim strEmpty As String = Path.Combine(Paths.NewFolder(), "start.dat")
+            StartDat.Write(strEmpty, Parameters())
+            f.txtDataFile.Text = strEmpty
+            Assert.Equal(0, Rows(f).Count)
+            Assert.False(f.bttDeleteUpdatingFile.Enabled)
+
             Dim strBad As String = Path.Combine(Paths.NewFolder(), "start.dat")
             File.WriteAllText(strBad, "not a data file")
             Dim oAnswers As Answers = New Answers().Message("Chyba", "OK").Start()
@@ -78,7 +85,7 @@ Public Class DataFileFormTests
             Dim oAnswers As Answers = New Answers().FileName("Nový datový soubor", Path.Combine(strDir, "x.dat")).Start()
             f.bttNewDataFile.PerformClick()
             Assert.True(oAnswers.Done)
-            Assert.Equal(strDir & "\start.dat", f.txtDataFile.Text)
+            Assert.Equal(Path.Combine(strDir, "start.dat"), f.txtDataFile.Text)
             Assert.True(f.tbpBasicSettings.Enabled And f.tbpAssembly.Enabled)
             Assert.Equal(0, Rows(f).Count)
             Assert.True(f.chkUpdateDataFile.Checked And f.rbtModifyDate.Checked And f.chkUpdatingAllFiles.Checked And f.rbtEXEAssembly.Checked)
@@ -90,7 +97,8 @@ Public Class DataFileFormTests
     ' Job 12: the list of files to update, edited through the fields below the grid.
     <Fact>
     Public Sub EditsFileList()
-        Using f As DataConfigurationForm = Opened(Folder())
+        Dim strDir As String = Folder()
+        Using f As DataConfigurationForm = Opened(strDir)
             f.tbcConfiguration.SelectedTab = f.tbpFileList
             f.bttNewUpdatingFile.PerformClick()
             Assert.Equal(String.Empty, f.txtUpdatingFile.Text)
@@ -108,7 +116,9 @@ Public Class DataFileFormTests
             Assert.Equal(2, Rows(f).Count)
 
             ' Mono's grid moves to the added row while the row is saved, so it asks once more.
-            f.txtUpdatingFile.Text = "other.txt"
+            oAnswers = New Answers().FileName("Výběr souboru", Path.Combine(strDir, "other.txt")).Start()
+            f.bttFindUpdatingFile.PerformClick()
+            Assert.Equal("other.txt", f.txtUpdatingFile.Text)
             oAnswers = New Answers().Message("Otázka", "No").Start()
             f.bttSaveUpdatingFile.PerformClick()
             Assert.Equal({"other.txt", False, True, False, True}, Rows(f)(2).ItemArray)
@@ -133,6 +143,12 @@ Public Class DataFileFormTests
             Assert.Equal(2, Rows(f).Count)
             Assert.Equal(1, f.dgrFiles.CurrentRowIndex)
             Assert.Equal("lib\x.dll", f.txtUpdatingFile.Text)
+            ' The last of two rows, then the only one; an empty list leaves nothing to delete.
+            f.bttDeleteUpdatingFile.PerformClick()
+            Assert.Equal("app.exe", f.txtUpdatingFile.Text)
+            f.bttDeleteUpdatingFile.PerformClick()
+            Assert.Equal(0, Rows(f).Count)
+            Assert.False(f.bttDeleteUpdatingFile.Enabled)
         End Using
     End Sub
 

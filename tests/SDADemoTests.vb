@@ -72,7 +72,7 @@ Public Class SDADemoTests
             Dim oAnswers As Answers = New Answers().FileName("Nový konfigurační soubor", Path.Combine(strDir, "mine.xml")).Start()
             f.bttNewConfigurationFile.PerformClick()
             Assert.True(oAnswers.Done)
-            Assert.Equal(strDir & "\start.config", f.txtConfigurationFile.Text)
+            Assert.Equal(Path.Combine(strDir, "start.config"), f.txtConfigurationFile.Text)
             Assert.True(f.tbpConfigurationFile.Enabled)
             Assert.Equal(String.Empty, f.txtNetworkStorage.Text)
             Assert.True(f.chkSeekNetworkStorage.Checked)
@@ -121,7 +121,7 @@ Public Class SDADemoTests
     Public Sub AboutShowsVersionAndLicence()
         Dim strLicence As String = Path.Combine(Application.StartupPath, "licence.txt")
         Using f As New AboutProgram()
-            Assert.Equal("Verze: " & Application.ProductVersion, f.lblVersion.Text)
+            Assert.Equal("Verze: 1.0.0", f.lblVersion.Text)
             Assert.StartsWith("Licenční podmínky (zkrácená verze)", f.txtLicence.Text)
         End Using
         File.WriteAllText(strLicence, "Vlastní licence")

@@ -13,7 +13,7 @@ Public Class DataConfigurationForm
         oSourceDataFile = New DataFile
 
         ' The help file is expected next to the executable. FullPath makes sure the folder ends
-        ' with a backslash before the name is added.
+        ' with the directory separator before the name is added.
         hlpApplication.HelpNamespace = FullPath(Application.StartupPath()) & cstrHelpFile
     End Sub
 
@@ -346,8 +346,8 @@ Public Class DataConfigurationForm
         'Uložení a kontrola vyplnění
         Dim drCurrent As DataRow
         If txtUpdatingFile.Text.Trim() <> String.Empty Then
-            ' strRootDirectory always ends with a backslash (see FullPath), and the text box holds
-            ' a path relative to it. Root "C:\App\" with "bin\a.dll" checks "C:\App\bin\a.dll".
+            ' strRootDirectory always ends with the directory separator (see FullPath), and the text
+            ' box holds a path relative to it. Root "C:\App\" with "bin\a.dll" checks "C:\App\bin\a.dll".
             If System.IO.File.Exists(strRootDirectory & txtUpdatingFile.Text.Trim()) = True Then
                 Dim bNotContained As Boolean
                 If bNewFile = True Then
@@ -425,6 +425,11 @@ Public Class DataConfigurationForm
             ' When the last row was deleted, the previous row becomes current. For example,
             ' deleting row 4 of 5 leaves 4 rows, and row 3 is selected.
             If (oFiles.Rows.Count <= intPosition) Then
+                ' Mono's DataGrid may keep its current row past the end of the table and ignore
+                ' the move; binding it again brings the current row back into the table.
+                If (dgrFiles.CurrentRowIndex >= oFiles.Rows.Count) Then
+                    dgrFiles.SetDataBinding(oDS, "UpdatingFiles")
+                End If
                 dgrFiles.CurrentRowIndex = (oFiles.Rows.Count - 1)
             Else
                 dgrFiles.CurrentRowIndex = intPosition
@@ -432,6 +437,8 @@ Public Class DataConfigurationForm
             ' True is passed so bModifyByUser is True again after the fields are refilled.
             ShowActualFilesRow(True)
         End If
+        ' With the last row gone there is no current row left to delete.
+        bttDeleteUpdatingFile.Enabled = (oFiles.Rows.Count > 0)
         bttSave.Enabled = True
         bttSaveUpdatingFile.Enabled = False
     End Sub
@@ -1032,7 +1039,7 @@ Public Class DataConfigurationForm
                 ' The chosen file name is always replaced by strStartName in the chosen folder.
                 ' Choosing "C:\App\x.config" gives "C:\App\start.config".
                 If fi.Name <> strStartName Then
-                    ' FullPath keeps a root folder such as "C:\" from getting a second backslash.
+                    ' FullPath keeps a root folder such as "C:\" from getting a second separator.
                     .FileName = FullPath(fi.DirectoryName()) & strStartName
                 End If
                 fi = Nothing
@@ -1113,7 +1120,8 @@ Public Class DataConfigurationForm
     '       Jméno:              FullPath
     '
     '       Popis:              Funkce, která ověří, zda řetězec obsahuje na konci
-    '                           backslash, a pokud ne, tak jej přidá
+    '                           oddělovač adresářů (System.IO.Path.DirectorySeparatorChar),
+    '                           a pokud ne, tak jej přidá
     '
     '       Jméno parametrů:    strPath
     '
@@ -1121,16 +1129,16 @@ Public Class DataConfigurationForm
     '
     '       Popis parametrů:    strPath ... Jméno adresáře, které se kontroluje
     '
-    '       Návratová hodnota:  Jméno adresáře, který na konci již obsahuje backslash
+    '       Návratová hodnota:  Jméno adresáře, který na konci již obsahuje oddělovač adresářů
     '
     ' ***************************************************************************************
     Private Function FullPath(ByVal strPath As String) As String
-        ' A backslash is appended only when it is missing. "C:\App" and "C:\App\" both give
-        ' "C:\App\".
-        If strPath.EndsWith("\") = True Then
+        ' The directory separator ("\" on Windows) is appended only when it is missing. "C:\App"
+        ' and "C:\App\" both give "C:\App\".
+        If strPath.EndsWith(System.IO.Path.DirectorySeparatorChar) = True Then
             FullPath = strPath
         Else
-            FullPath = strPath & "\"
+            FullPath = strPath & System.IO.Path.DirectorySeparatorChar
         End If
     End Function
 
@@ -1489,14 +1497,15 @@ Public Class DataConfigurationForm
 
             'Zjištění adresáře datového souboru
             fiDta = New FileInfo(oSourceDataFile.FileName)
-            ' The root folder is taken from the loaded data file and always ends with a backslash.
+            ' The root folder is taken from the loaded data file and always ends with the directory
+            ' separator.
             ' Every file in the update list is stored relative to it.
             strRootDirectory = FullPath(fiDta.DirectoryName)
             fiDta = Nothing
 
             SetEnabledDataFilePanels(True)
             bttSaveUpdatingFile.Enabled = False
-            bttDeleteUpdatingFile.Enabled = dgrFiles.CurrentRowIndex >= 0
+            bttDeleteUpdatingFile.Enabled = (oFiles.Rows.Count > 0)
             ' Saving is disabled last, after all fields are set, so the form starts out unchanged.
             bttSave.Enabled = False
             bttOk.Enabled = True
