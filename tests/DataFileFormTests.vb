@@ -67,6 +67,13 @@ Public Class DataFileFormTests
             f.txtDataFile.Text = strEmpty
             Assert.Equal(0, Rows(f).Count)
             Assert.False(f.bttDeleteUpdatingFile.Enabled)
+            ' Its fields start a new entry: a name typed and saved is added.
+            File.WriteAllText(Path.Combine(Path.GetDirectoryName(strEmpty), "a.txt"), "a")
+            f.tbcConfiguration.SelectedTab = f.tbpFileList
+            f.txtUpdatingFile.Text = "a.txt"
+            f.bttSaveUpdatingFile.PerformClick()
+            Assert.Equal("a.txt", Rows(f).Cast(Of DataRow)().Single().Item("FileName"))
+            f.bttSave.PerformClick()
 
             Dim strBad As String = Path.Combine(Paths.NewFolder(), "start.dat")
             File.WriteAllText(strBad, "not a data file")
@@ -91,6 +98,15 @@ Public Class DataFileFormTests
             Assert.True(f.chkUpdateDataFile.Checked And f.rbtModifyDate.Checked And f.chkUpdatingAllFiles.Checked And f.rbtEXEAssembly.Checked)
             Assert.StartsWith("Upozornění!", f.txtStopActualizationAlert.Text)
             Assert.False(f.txtClassName.Enabled)
+        End Using
+        ' With unsaved edits it asks first; Yes keeps them.
+        Using f As DataConfigurationForm = Opened(Folder())
+            f.txtCommandlineArguments.Text = "-q"
+            Dim oAnswers As Answers = New Answers().FileName("Nový datový soubor", Path.Combine(strDir, "x.dat")).Message("Upozornění", "Yes").Start()
+            f.bttNewDataFile.PerformClick()
+            Assert.True(oAnswers.Done)
+            Assert.Equal("-q", f.txtCommandlineArguments.Text)
+            Assert.Equal(2, Rows(f).Count)
         End Using
     End Sub
 
@@ -130,11 +146,19 @@ Public Class DataFileFormTests
             f.rbtModifyDateUpdatingFile.Checked = True
             f.bttSaveUpdatingFile.PerformClick()
             Assert.Equal({"app.exe", True, False, False, True}, Rows(f)(0).ItemArray)
+            ' Yes keeps the edits, which are then saved to their own row.
+            File.WriteAllText(Path.Combine(strDir, "new.txt"), "new")
+            f.txtUpdatingFile.Text = "new.txt"
+            oAnswers = New Answers().Message("Otázka", "Yes").Start()
+            f.dgrFiles.CurrentRowIndex = 1
+            f.bttSaveUpdatingFile.PerformClick()
+            Assert.Equal({"new.txt", True, False, False, True}, Rows(f)(0).ItemArray)
+            Assert.Equal("lib\x.dll", Rows(f)(1).Item("FileName"))
             f.rbtGAC.Checked = True
             oAnswers = New Answers().Message("Otázka", "No").Start()
-            f.dgrFiles.CurrentRowIndex = 1
+            f.dgrFiles.CurrentRowIndex = 2
             Assert.Single(oAnswers.Messages)
-            Assert.Equal("lib\x.dll", f.txtUpdatingFile.Text)
+            Assert.Equal("other.txt", f.txtUpdatingFile.Text)
             Assert.True(Rows(f)(0).Item("CopyToDirectory"))
 
             ' Deleting the last row moves to the one before it.
@@ -145,10 +169,11 @@ Public Class DataFileFormTests
             Assert.Equal("lib\x.dll", f.txtUpdatingFile.Text)
             ' The last of two rows, then the only one; an empty list leaves nothing to delete.
             f.bttDeleteUpdatingFile.PerformClick()
-            Assert.Equal("app.exe", f.txtUpdatingFile.Text)
+            Assert.Equal("new.txt", f.txtUpdatingFile.Text)
             f.bttDeleteUpdatingFile.PerformClick()
             Assert.Equal(0, Rows(f).Count)
             Assert.False(f.bttDeleteUpdatingFile.Enabled)
+            Assert.Equal(String.Empty, f.txtUpdatingFile.Text)
         End Using
     End Sub
 

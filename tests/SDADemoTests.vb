@@ -88,7 +88,7 @@ Public Class SDADemoTests
         Using f As DataConfigurationForm = Open()
             f.txtConfigurationFile.Text = strFile
             f.tbcConfiguration.SelectedIndex = 1
-            Assert.Equal(strFile.Substring(0, 3) & "..." & strFile.Substring(strFile.Length - 9), f.sbpFile.Text)
+            Assert.Equal(strFile.Substring(0, 3) & "..." & strFile.Substring(strFile.Length - 94), f.sbpFile.Text)
             f.tbcConfiguration.SelectedIndex = 2
             Assert.Equal(String.Empty, f.sbpFile.Text)
             f.tbcConfiguration.SelectedIndex = 0

@@ -268,8 +268,10 @@ Public Class DataConfigurationForm
 
     Private Sub bttNewConfigurationFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bttNewConfigurationFile.Click
         'Vybrání cesty pro uložení nového konfiguračního souboru
+        ' Answering Yes to keep unsaved edits leaves the page enabled, and the form as it is.
         If PlacedNewFile(oSourceConfigurationFile, txtConfigurationFile, "Nový konfigurační soubor", _
-                         "start.config|start.config", "start.config") = True Then
+                         "start.config|start.config", "start.config") = True AndAlso _
+                         tbpConfigurationFile.Enabled = False Then
             'Soubor je uživatelem určen, takže je vytvořen a nastaveny jeho vlastnosti
             LoadConfigFileToForm(True)
         End If
@@ -284,8 +286,9 @@ Public Class DataConfigurationForm
 
     Private Sub bttNewDataFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bttNewDataFile.Click
         'Vybrání cesty určení souboru, do kterého se mají ukládat nově vyplněné datové soubory
+        ' Answering Yes to keep unsaved edits leaves the pages enabled, and the form as it is.
         If PlacedNewFile(oSourceDataFile, txtDataFile, "Nový datový soubor", "start.dat|start.dat", _
-                         "start.dat") = True Then
+                         "start.dat") = True AndAlso tbpBasicSettings.Enabled = False Then
             'Soubor je uživatelem určen, takže je vytvořen a nastaveny jeho vlastnosti
             'Nutné stvořit nový seznam souborů
             CreateFilesTable()
@@ -355,14 +358,15 @@ Public Class DataConfigurationForm
                     bNotContained = (ContainsUpdatingFile(-1) = False)
                 Else
                     ' When an existing row is edited, its own index is skipped, so keeping the
-                    ' same file name is not reported as a duplicate.
-                    bNotContained = (ContainsUpdatingFile(dgrFiles.CurrentRowIndex) = False)
+                    ' same file name is not reported as a duplicate. That row is the one shown in
+                    ' the fields, which stays when the grid moved on and the user kept the edits.
+                    bNotContained = (ContainsUpdatingFile(intActualGridRow) = False)
                 End If
                 If bNotContained = True Then
                     If bNewFile = True Then
                         drCurrent = oFiles.NewRow()
                     Else
-                        drCurrent = oFiles.Rows(dgrFiles.CurrentRowIndex)
+                        drCurrent = oFiles.Rows(intActualGridRow)
                     End If
                     drCurrent.Item(cstrFileName) = txtUpdatingFile.Text.Trim()
                     ' Create date and modify date are stored as two separate Boolean columns taken
@@ -384,8 +388,10 @@ Public Class DataConfigurationForm
                     ' the user would be asked about unsaved changes that were just saved.
                     bttSaveUpdatingFile.Enabled = False
                     If bNewFile = True Then
-                        ' A new row is always appended, so it is the last row of the table.
+                        ' A new row is always appended, so it is the last row of the table, and
+                        ' the fields now show it.
                         dgrFiles.CurrentRowIndex = oFiles.Rows.Count - 1
+                        intActualGridRow = dgrFiles.CurrentRowIndex
                     End If
                     bttDeleteUpdatingFile.Enabled = (dgrFiles.CurrentRowIndex >= 0)
                     bNewFile = False
@@ -436,6 +442,14 @@ Public Class DataConfigurationForm
             End If
             ' True is passed so bModifyByUser is True again after the fields are refilled.
             ShowActualFilesRow(True)
+            intActualGridRow = dgrFiles.CurrentRowIndex
+        Else
+            ' With the last row gone the fields start a new entry, as after bttNewUpdatingFile.
+            bModifyByUser = False
+            ClearUpdatingFileData()
+            bNewFile = True
+            intActualGridRow = -1
+            bModifyByUser = True
         End If
         ' With the last row gone there is no current row left to delete.
         bttDeleteUpdatingFile.Enabled = (oFiles.Rows.Count > 0)
@@ -1356,12 +1370,10 @@ Public Class DataConfigurationForm
         If (intMaxLength >= strSource.Length) Then
             CutOutOfString = strSource
         Else
-            ' Worked example with intMarkStartedFrom 4 and mark "..." on a 150-character path:
-            ' intStartOfEnd = 150 - 4 - 3 - 2 = 141. The result is the first 3 characters, then
-            ' "...", then the characters from index 141 on, 15 characters in all. intMaxLength
-            ' only decides whether cutting happens at all. The length of the kept tail comes from
-            ' intMarkStartedFrom and the mark length.
-            intStartOfEnd = strSource.Length - intMarkStartedFrom - strMark.Length - 2
+            ' Worked example with intMaxLength 100, intMarkStartedFrom 4 and mark "..." on a
+            ' 150-character path: intStartOfEnd = 150 - (100 - 3 - 3) = 56. The result is the
+            ' first 3 characters, then "...", then the last 94 characters, 100 characters in all.
+            intStartOfEnd = strSource.Length - (intMaxLength - (intMarkStartedFrom - 1) - strMark.Length)
             ' intMarkStartedFrom counts from 1, so Substring(0, intMarkStartedFrom - 1) keeps the
             ' characters before that position. A value below 1 gives a negative length here.
             CutOutOfString = strSource.Substring(0, intMarkStartedFrom - 1) & strMark & _
@@ -1472,10 +1484,12 @@ Public Class DataConfigurationForm
                 dgrFiles.SetDataBinding(oDS, "UpdatingFiles")
                 ' A current row exists only when the table has rows; Mono's DataGrid reports
                 ' row 0 for an empty table, where .NET reports -1.
+                intActualGridRow = -1
                 If (oFiles.Rows.Count > 0) Then
                     ' bModifyByUser is False at this point, so the row is shown without being
                     ' marked as changed.
                     ShowActualFilesRow(bModifyByUser)
+                    intActualGridRow = dgrFiles.CurrentRowIndex
                 End If
 
                 txtStopActualizationAlert.Text = .AlertForStopActualization
@@ -1493,7 +1507,8 @@ Public Class DataConfigurationForm
                 txtCommandlineArguments.Text = .AssemblyParameters
             End With
             bModifyByUser = True
-            bNewFile = False
+            ' With no files listed the fields start a new entry, which saving adds.
+            bNewFile = (oFiles.Rows.Count = 0)
 
             'Zjištění adresáře datového souboru
             fiDta = New FileInfo(oSourceDataFile.FileName)

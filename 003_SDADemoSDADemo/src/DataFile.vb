@@ -263,9 +263,13 @@ Public NotInheritable Class DataFile
 
         inStream = New StreamReader(oFileStream)
         ds = New CryptoStream(oFileStream, decryptor, CryptoStreamMode.Read)
-        oData.ReadXml(ds, XmlReadMode.ReadSchema)
-        inStream.Close()
-        oFileStream.Close()
+        ' The file is closed also when it can't be read, so it isn't left locked.
+        Try
+            oData.ReadXml(ds, XmlReadMode.ReadSchema)
+        Finally
+            inStream.Close()
+            oFileStream.Close()
+        End Try
 
         DatasetToParameters()
 
