@@ -134,6 +134,9 @@ Public Class FolderPickerTests
     <Fact>
     Public Sub DriversListsStandInDrives()
         Dim oDrivers As New Drivers()
+        ' Set before the control is placed on a form, as designer code does.
+        oDrivers.BackColor = SystemColors.Info
+        Assert.Equal(SystemColors.Info, oDrivers.BackColor)
         Dim intChanges As Integer = 0
         AddHandler oDrivers.DriverChange, Sub() intChanges += 1
         oDrivers.DataBind()
@@ -144,13 +147,23 @@ Public Class FolderPickerTests
         Assert.Equal(1, intChanges)
         oDrivers.SelectedValue = "X" & Driver.DriverSeparator & Driver.DirectorySeparator
         Assert.Equal("C//", oDrivers.SelectedValue)
+        ' Binding again keeps the chosen drive.
+        Directory.CreateDirectory("D")
+        Try
+            oDrivers.DataBind()
+            oDrivers.SelectedValue = "D//"
+            oDrivers.DataBind()
+            Assert.Equal("D//", oDrivers.SelectedValue)
+        Finally
+            Directory.Delete("D")
+        End Try
 
         Assert.True(Driver.Exists("C//"))
         Assert.False(Driver.Exists("C/"))
         Assert.False(Driver.Exists("C//Data"))
 
         Directory.SetCurrentDirectory(Paths.NewFolder())
-        Assert.Equal("Nepodařilo se najít logické disky v tomto počítači!", Assert.Throws(Of Exception)(Sub() oDrivers.DataBind()).Message)
+        Assert.Equal("Nepodařilo se najít logické disky v tomto počítači!", Assert.Throws(Of Exception)(Sub() Call New Drivers().DataBind()).Message)
     End Sub
 
     ' Job 6: the folder tree of a drive, lazy or whole, Value, DirectoryChange and the images.

@@ -73,7 +73,11 @@ Public Class Drivers
         End Get
         Set(ByVal Value As Drawing.Color)
             cboMain.BackColor = Value
-            MyBase.BackColor = Me.ParentForm.BackColor
+            ' Before the control is placed on a form, as in designer code, there is no form to
+            ' take the colour from.
+            If Not (Me.ParentForm Is Nothing) Then
+                MyBase.BackColor = Me.ParentForm.BackColor
+            End If
         End Set
     End Property
 
@@ -236,7 +240,7 @@ Public Class Drivers
         ' Before the first bind there is no selection worth keeping; later binds try to
         ' restore it after the list is rebuilt.
         If bBind Then
-            strOldDriver = cboMain.SelectedText
+            strOldDriver = CStr(cboMain.SelectedItem)
         Else
             strOldDriver = String.Empty
         End If
@@ -293,7 +297,7 @@ Public Class Drivers
         If strOldDriver = String.Empty Then
             FirstSelectExistDrive()
         ElseIf cboMain.Items.Contains(strOldDriver) Then
-            cboMain.SelectedText = strOldDriver
+            cboMain.SelectedIndex = cboMain.Items.IndexOf(strOldDriver)
         ElseIf cboMain.Items.Count > 0 Then
             cboMain.SelectedIndex = 0
         End If
@@ -316,6 +320,7 @@ Public Class Drivers
         ' Keeps the control exactly as tall as the inner combo box, so it cannot be sized
         ' taller than the box it shows.
         Me.Height = cboMain.Height
+        MyBase.OnResize(e)
     End Sub
 
     ''' <summary>
@@ -359,14 +364,14 @@ Public Class Drivers
     ''' DriversShowType setter can all throw.
     ''' </summary>
     Private Sub FirstSelectExistDrive()
-        If cboMain.Items.Contains("C" & Driver.DirectorySeparator) Then
-            cboMain.SelectedIndex = cboMain.Items.IndexOf("C" & Driver.DirectorySeparator)
+        If cboMain.Items.Contains("C" & Driver.DriverSeparator) Then
+            cboMain.SelectedIndex = cboMain.Items.IndexOf("C" & Driver.DriverSeparator)
         ElseIf dstDriversShowType = RenbeRia.Directory.DriversShowType.AllLogicalDrivers Then
             If cboMain.Items.Count > 0 Then
                 Dim intIndex As Integer = 0
                 ' Checks the drive roots again at selection time, so a drive listed during
                 ' binding but missing now is passed over.
-                While Not IO.Directory.Exists(CStr(cboMain.Items(intIndex) & Driver.DirectorySeparator))
+                While intIndex < cboMain.Items.Count AndAlso Not IO.Directory.Exists(CStr(cboMain.Items(intIndex) & Driver.DirectorySeparator))
                     intIndex += 1
                 End While
 

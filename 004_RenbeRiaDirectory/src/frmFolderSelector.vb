@@ -106,7 +106,7 @@ Partial Friend Class frmFolderSelector
 											 MessageBoxIcon.Error)
 			Me.DialogResult = Windows.Forms.DialogResult.Cancel
 
-		Catch io As System.IO.IOException
+		Catch io As System.IO.IOException When Not (TypeOf io Is System.IO.DirectoryNotFoundException)
 			MessageBox.Show(Me, "Nový adrsář se nepodařilo vytvořit, " & _
 											 "protože došlo k chybě při" & _
 											 " přístupu do něj!", "Chyba", _
