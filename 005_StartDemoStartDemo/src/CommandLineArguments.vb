@@ -42,7 +42,7 @@ Public Class CommandLineArguments
 
         ' The loop ends once no further space or quote is found. The text after the last
         ' boundary is handled after the loop.
-        Do While intSeparatorIndex > 0
+        Do While intSeparatorIndex > 0 Or (bSeparator And intDoubleIndex >= 0)
             ' True - read value of parameter.
             ' False - read separator.
             If bSeparator Then

@@ -363,10 +363,13 @@ Public Class DataFile
         'Create CrStream...Decrypted Data save here!
         Dim crStream As New CryptoStream(fileStream, Decrypt, CryptoStreamMode.Read)
         'Fill Dataset with decrypted Data
-        oData.ReadXml(crStream, XmlReadMode.ReadSchema)
-        'Close StreamReader and FileStream
-        sr.Close()
-        fileStream.Close()
+        Try
+            oData.ReadXml(crStream, XmlReadMode.ReadSchema)
+        Finally
+            'Close StreamReader and FileStream
+            sr.Close()
+            fileStream.Close()
+        End Try
         'Infer parameters from dataset
         DatasetToParameters()
         'Reset

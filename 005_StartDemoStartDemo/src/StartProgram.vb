@@ -77,7 +77,8 @@ Module StartProgram
             'èíèöèàëèçàöèÿ Splash îáüåêòà, ïðîâåðêà íàëè÷èÿ ðèñóíêà è îòîáðàæåíèå Splash
             If StrComp(oDataFile.PictureFileForSplashWindow, String.Empty) <> 0 AndAlso File.Exists(strDemoDirectory & oDataFile.PictureFileForSplashWindow) Then
                 oSplash = New SplashWindow()
-                oSplash.BackgroundImage = Image.FromFile(strDemoDirectory & oDataFile.PictureFileForSplashWindow)
+                'The picture is read into memory, so its file stays free to be updated
+                oSplash.BackgroundImage = Image.FromStream(New MemoryStream(File.ReadAllBytes(strDemoDirectory & oDataFile.PictureFileForSplashWindow)))
                 oSplash.Show()
                 Application.DoEvents()
             End If
