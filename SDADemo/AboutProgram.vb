@@ -35,7 +35,7 @@ Partial Public Class AboutProgram
             txtLicence.Text &= "4. Autor programu není odpovědný za případné škody způsobené použitím programu."
         End If
 
-        lblVersion.Text = "Verze: " & Application.ProductVersion.ToString()
+        lblVersion.Text = "Verze: " & Application.ProductVersion
         ' The link spans the whole label text, and its LinkData is the address that is opened when
         ' it is clicked.
         lnlCreator.Links.Add(0, lnlCreator.Text.Length, "www.novasoft.example")

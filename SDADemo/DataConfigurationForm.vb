@@ -324,7 +324,7 @@ Public Class DataConfigurationForm
         If bttSaveUpdatingFile.Enabled = True And bNewFile = False Then
             'Uživatel nemá uloženy údaje, které dosud nastavil. Upozornění.
             bFinality = (MessageBox.Show(Me, "Nemáte uloženy pozměněné údaje o způsobu aktualizace zvoleného souboru!" & _
-                        Chr(13) & Chr(10) & "Chcete mít možnost údaje uložit?", "Otázka", MessageBoxButtons.YesNo, _
+                        vbCrLf & "Chcete mít možnost údaje uložit?", "Otázka", MessageBoxButtons.YesNo, _
                         MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No)
         Else
             'Uživatel je buď nemá uloženy, nebo došlo k chybě programu a hlášení by zde nedávalo smysl
@@ -405,7 +405,7 @@ Public Class DataConfigurationForm
                 End If
             Else
                 'Upozornění, že soubor neexistuje
-                MessageBox.Show(Me, "Specifikovaný soubor neexistuje!" & Chr(13) & Chr(10) & _
+                MessageBox.Show(Me, "Specifikovaný soubor neexistuje!" & vbCrLf & _
                     "Zvolený soubor musí ležet ve stejném adresáři jako datový soubor nebo v jeho podadresáři.", "Chyba", MessageBoxButtons.OK, _
                         MessageBoxIcon.Error)
             End If
@@ -616,7 +616,7 @@ Public Class DataConfigurationForm
     End Sub
 
     Private Sub dgrFiles_CurrentCellChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgrFiles.CurrentCellChanged
-        Dim bFinality As Boolean, bTmpActualies As Boolean
+        Dim bFinality As Boolean, bModifyByUserAfter As Boolean
 
         ' CurrentCellChanged also fires when the user moves between cells of the same row.
         ' Comparing against intActualGridRow reacts only to a change of row.
@@ -627,20 +627,20 @@ Public Class DataConfigurationForm
                 ' Button2 (No) is the default, and No means discard the edits and show the new
                 ' row. Yes keeps the edited values in the fields.
                 bFinality = (MessageBox.Show(Me, "Nemáte uloženy pozměněné údaje o způsobu aktualizace zvoleného souboru!" & _
-                            Chr(13) & Chr(10) & "Chcete mít možnost údaje uložit?", "Otázka", MessageBoxButtons.YesNo, _
+                            vbCrLf & "Chcete mít možnost údaje uložit?", "Otázka", MessageBoxButtons.YesNo, _
                             MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No)
                 ' After a user-answered prompt the fields are refilled as a user action, so
                 ' bModifyByUser ends as True.
-                bTmpActualies = True
+                bModifyByUserAfter = True
             Else
                 bFinality = True
                 ' Without a prompt the current flag is kept. A row change caused by SetDataBinding
                 ' during loading therefore leaves bModifyByUser False.
-                bTmpActualies = bModifyByUser
+                bModifyByUserAfter = bModifyByUser
             End If
 
             If (bFinality = True) Then
-                ShowActualFilesRow(bTmpActualies)
+                ShowActualFilesRow(bModifyByUserAfter)
                 bNewFile = False
                 bttSaveUpdatingFile.Enabled = False
                 bttDeleteUpdatingFile.Enabled = True
@@ -744,7 +744,7 @@ Public Class DataConfigurationForm
             Else
                 'Adresáře a soubory je nutné upravit na tutéž cestu a stejná výjimka, jako v případě
                 'zvoleného souboru
-                MessageBox.Show(Me, "Datový a konfigurační soubor musí ležet ve stejném adresáři!" & Chr(13) & Chr(10) & _
+                MessageBox.Show(Me, "Datový a konfigurační soubor musí ležet ve stejném adresáři!" & vbCrLf & _
                                 "Údaje nastavené ve formuláři nebudou uloženy!", "Chyba", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Error)
                 bFinality = False
@@ -779,7 +779,7 @@ Public Class DataConfigurationForm
             ' question. Button2 (No) is the default and means load anyway. Yes keeps the form as
             ' it is and loads nothing.
             bFinality = (MessageBox.Show(Me, "Údaje zobrazené ve formuláři nemáte uloženy!" & _
-                        Chr(13) & Chr(10) & _
+                        vbCrLf & _
                         "Chcete mít možnost si je uložit před výběrem nového konfiguračního souboru?", _
                         "Upozornění", _
                         MessageBoxButtons.YesNo, _
@@ -821,7 +821,7 @@ Public Class DataConfigurationForm
             ' Same question as for the configuration file. Answering Yes loads nothing, even
             ' though the path text has already changed.
             bFinality = (MessageBox.Show(Me, "Údaje zobrazené ve formuláři nemáte uloženy!" & _
-                        Chr(13) & Chr(10) & _
+                        vbCrLf & _
                         "Chcete mít možnost si je uložit před výběrem nového datového souboru?", _
                         "Upozornění", _
                         MessageBoxButtons.YesNo, _
@@ -961,9 +961,8 @@ Public Class DataConfigurationForm
     '
     ' ***************************************************************************************
     Private Function SelectDirectory(ByVal strTitle As String, ByVal strStartDirectory As String) As String
-        ' Holds the item ID list pointer returned by SHBrowseForFolder, not a position.
-        Dim intDirectoryPosition As Integer
-        Dim intControl As Integer
+        Dim intIDList As Integer
+        Dim intNullPosition As Integer
         Dim uBrowseInfo As BrowseInfo
         Dim strFile As String
         Dim strDirectory As String
@@ -975,20 +974,20 @@ Public Class DataConfigurationForm
         uBrowseInfo.ulFlags = BIF_RETURNONLYFSDIRS
         ' SHBrowseForFolder returns a pointer to an item ID list, or zero when the user cancels.
         ' Only a non-zero value is turned into a path and freed.
-        intDirectoryPosition = SHBrowseForFolder(uBrowseInfo)
-        If intDirectoryPosition Then
+        intIDList = SHBrowseForFolder(uBrowseInfo)
+        If intIDList Then
             ' The buffer is MAX_PATH (260) null characters, so SHGetPathFromIDList has room to
             ' write a full path into it.
             strFile = New String(Chr(0), MAX_PATH)
-            SHGetPathFromIDList(intDirectoryPosition, strFile)
+            SHGetPathFromIDList(intIDList, strFile)
             ' The ID list is freed with CoTaskMemFree only after SHGetPathFromIDList has read it.
             ' Freeing it earlier would hand a released pointer to the shell.
-            CoTaskMemFree(intDirectoryPosition)
+            CoTaskMemFree(intIDList)
             ' The returned path ends at the first null character. Everything after it is unused
             ' buffer and is cut off. A buffer with no null at all is treated as no selection.
-            intControl = InStr(strFile, vbNullChar)
-            If intControl Then
-                strFile = Strings.Left(strFile, intControl - 1)
+            intNullPosition = InStr(strFile, vbNullChar)
+            If intNullPosition Then
+                strFile = Strings.Left(strFile, intNullPosition - 1)
             Else
                 strFile = String.Empty
             End If

@@ -231,12 +231,12 @@ Public NotInheritable Class DataFile
 
     Public Sub LoadFile(ByVal NewSourceFile As String) Implements IConfigFile.LoadFile
         Dim oFileStream As FileStream
-        Dim DESkeyArray(32) As Byte
-        Dim DESIVArray(32) As Byte
+        Dim KeyArray(32) As Byte
+        Dim IVArray(32) As Byte
         Dim oStringKey As String
         Dim inStream As StreamReader
-        Dim desProvider As RijndaelManaged
-        Dim ds As CryptoStream
+        Dim rijndaelProvider As RijndaelManaged
+        Dim crStream As CryptoStream
         Dim decryptor As ICryptoTransform
 
         strSourceFile = NewSourceFile
@@ -246,26 +246,26 @@ Public NotInheritable Class DataFile
         oData = New DataSet
 
         oStringKey = "REPLACE_WITH_32_CHAR_KEY_0000000"
-        DESkeyArray = System.Text.ASCIIEncoding.ASCII.GetBytes(oStringKey)
+        KeyArray = System.Text.ASCIIEncoding.ASCII.GetBytes(oStringKey)
         oStringKey = "REPLACE_WITH_32_CHAR_IV_00000000"
-        DESIVArray = System.Text.ASCIIEncoding.ASCII.GetBytes(oStringKey)
+        IVArray = System.Text.ASCIIEncoding.ASCII.GetBytes(oStringKey)
 
         SetStartValues()
 
         oFileStream = New FileStream(strSourceFile, FileMode.Open)
 
-        desProvider = New RijndaelManaged()
+        rijndaelProvider = New RijndaelManaged()
 
-        desProvider.BlockSize = 256
-        desProvider.KeySize = 256
+        rijndaelProvider.BlockSize = 256
+        rijndaelProvider.KeySize = 256
 
-        decryptor = desProvider.CreateDecryptor(DESkeyArray, DESIVArray)
+        decryptor = rijndaelProvider.CreateDecryptor(KeyArray, IVArray)
 
         inStream = New StreamReader(oFileStream)
-        ds = New CryptoStream(oFileStream, decryptor, CryptoStreamMode.Read)
+        crStream = New CryptoStream(oFileStream, decryptor, CryptoStreamMode.Read)
         ' The file is closed also when it can't be read, so it isn't left locked.
         Try
-            oData.ReadXml(ds, XmlReadMode.ReadSchema)
+            oData.ReadXml(crStream, XmlReadMode.ReadSchema)
         Finally
             inStream.Close()
             oFileStream.Close()
@@ -276,7 +276,7 @@ Public NotInheritable Class DataFile
         inStream = Nothing
         oFileStream = Nothing
         decryptor = Nothing
-        desProvider = Nothing
+        rijndaelProvider = Nothing
     End Sub
 
     ''' <summary>Add file object to file list.</summary>
@@ -467,14 +467,14 @@ Public NotInheritable Class DataFile
     End Sub
 
     Private Sub DatasetToParameters()
-        Dim oNewFileList As UpdatingFileData
+        Dim oUpdatingFileData As UpdatingFileData
         Dim i As Integer
-        Dim oTypeName As Object
+        Dim oParameterName As Object
 
         For i = 0 To oData.Tables(ParametersConstant).Rows.Count - 1
 
-            oTypeName = oData.Tables(ParametersConstant).Rows(i).Item(ParameterNameConstant)
-            Select Case oTypeName
+            oParameterName = oData.Tables(ParametersConstant).Rows(i).Item(ParameterNameConstant)
+            Select Case oParameterName
                 Case UpdatingDataFileConstant
                     bUpdatingDataFile = CType(oData.Tables(ParametersConstant).Rows(i).Item(ParameterValueConstant), Boolean)
                 Case GlobalKindOfVersionControlConstant
@@ -514,12 +514,12 @@ Public NotInheritable Class DataFile
 
         For i = 0 To oData.Tables(FilesConstant).Rows.Count - 1
 
-            oNewFileList = New UpdatingFileData(CType(oData.Tables(FilesConstant).Rows(i).Item(FileNameConstant), String), _
+            oUpdatingFileData = New UpdatingFileData(CType(oData.Tables(FilesConstant).Rows(i).Item(FileNameConstant), String), _
                                                 CType(oData.Tables(FilesConstant).Rows(i).Item(CopyToDirectoryConstant), Boolean), _
                                                 CType(oData.Tables(FilesConstant).Rows(i).Item(CopyToGACConstant), Boolean), _
                                                 CType(oData.Tables(FilesConstant).Rows(i).Item(FileVersionControlConstant), FileKindOfVersionControl))
 
-            oFileList.Add(oNewFileList)
+            oFileList.Add(oUpdatingFileData)
         Next i
     End Sub
 
