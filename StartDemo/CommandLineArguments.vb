@@ -24,7 +24,7 @@ Public Class CommandLineArguments
     ''' </summary>
     Public Sub New(ByVal CommandLineArgs As String)
         ' Declare.
-        Dim bSeparator, bDouble As Boolean
+        Dim bSeparator As Boolean
         Dim intSeparatorIndex, intDoubleIndex, intStart As Integer
         Dim strValue As String
         Dim strDoubleChr As String = String.Empty

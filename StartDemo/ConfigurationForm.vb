@@ -103,7 +103,7 @@ Public Class ConfigurationForm
         Dim Browse As BrowseInfo
         Dim pathID As Integer
         Dim pos As Integer
-        Dim Tmp As String
+        Dim strPath As String
 
         ' Trim directory.
         strStartDirectory = strStartDirectory.Trim()
@@ -117,19 +117,19 @@ Public Class ConfigurationForm
         If pathID Then
 
             ' The string is pre-sized with nulls because the call fills it in place.
-            Tmp = New String(Chr(0), MAX_PATH)
+            strPath = New String(Chr(0), MAX_PATH)
 
-            Call SHGetPathFromIDList(pathID, Tmp)
+            Call SHGetPathFromIDList(pathID, strPath)
             ' The ID list is allocated by the shell and is freed only after the path has been
             ' read from it.
             Call CoTaskMemFree(pathID)
 
             ' Get the return value.
-            pos = InStr(Tmp, Chr(0))
+            pos = InStr(strPath, vbNullChar)
 
             ' The path ends at the first null. If no null is found, the result is empty.
-            If pos Then Tmp = Strings.Left(Tmp, pos - 1) Else Tmp = String.Empty
-            SelectDirectory = Tmp
+            If pos Then strPath = Strings.Left(strPath, pos - 1) Else strPath = String.Empty
+            SelectDirectory = strPath
 
         Else
             ' Cancelling gives an empty string, which btnFind_Click ignores, so the text box

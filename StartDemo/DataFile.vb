@@ -422,53 +422,53 @@ Public Class DataFile
     Private Sub DatasetToParameters()
         Dim iLoopIndex As Integer
         Dim oUpdatingFileData As UpdatingFileData
-        Dim iTempParameterNameFound As Object
+        Dim oParameterName As Object
         'Nastaveni obecnych parametru
         For iLoopIndex = 0 To oData.Tables(ParametersConstant).Rows.Count - 1
-            iTempParameterNameFound = oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterNameConstant)
-            If iTempParameterNameFound = UpdatingDataFileConstant Then
+            oParameterName = oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterNameConstant)
+            If oParameterName = UpdatingDataFileConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 bUpdatingDataFile = CBool(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant))
-            ElseIf iTempParameterNameFound = GlobalKindOfVersionControlConstant Then
+            ElseIf oParameterName = GlobalKindOfVersionControlConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 eGlobalKindOfVersionControl = CType(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant), FileKindOfVersionControl)
-            ElseIf iTempParameterNameFound = UpdatingAllFilesConstant Then
+            ElseIf oParameterName = UpdatingAllFilesConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 bUpdatingAllFiles = CBool(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant))
-            ElseIf iTempParameterNameFound = AlertForStopActualizationConstant Then
+            ElseIf oParameterName = AlertForStopActualizationConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 strAlertForStopActualization = CStr(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant))
-            ElseIf iTempParameterNameFound = AlertForNotExistFileConstant Then
+            ElseIf oParameterName = AlertForNotExistFileConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 strAlertForNotExistFile = CStr(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant))
-            ElseIf iTempParameterNameFound = AlertForNotExistUpdatingDirectoryConstant Then
+            ElseIf oParameterName = AlertForNotExistUpdatingDirectoryConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 strAlertForNotExistUpdatingDirectory = CStr(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant))
-            ElseIf iTempParameterNameFound = AlertForNotCopyFileConstant Then
+            ElseIf oParameterName = AlertForNotCopyFileConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 strAlertForNotCopyFile = CStr(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant))
-            ElseIf iTempParameterNameFound = AlertForNotFindGACConstant Then
+            ElseIf oParameterName = AlertForNotFindGACConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 strAlertForNotFindGAC = CStr(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant))
-            ElseIf iTempParameterNameFound = AlertForNotGACRegistrationConstant Then
+            ElseIf oParameterName = AlertForNotGACRegistrationConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 strAlertForNotGACRegistration = CStr(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant))
-            ElseIf iTempParameterNameFound = PictureFileForSplashWindowsConstant Then
+            ElseIf oParameterName = PictureFileForSplashWindowsConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 strPictureFileForSplashWindows = CStr(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant))
-            ElseIf iTempParameterNameFound = StartAssemblyTypeConstant Then
+            ElseIf oParameterName = StartAssemblyTypeConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 eStartAssemblyType = CType(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant), AssemblyType)
-            ElseIf iTempParameterNameFound = StartAssemblyConstant Then
+            ElseIf oParameterName = StartAssemblyConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 strStartAssembly = CStr(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant))
-            ElseIf iTempParameterNameFound = StartingClassConstant Then
+            ElseIf oParameterName = StartingClassConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 strStartingClass = CStr(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant))
-            ElseIf iTempParameterNameFound = UsingCommandlineArgumentsConstant Then
+            ElseIf oParameterName = UsingCommandlineArgumentsConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 bUsingCommandlineArguments = CBool(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant))
-            ElseIf iTempParameterNameFound = AssemblyParametersConstant Then
+            ElseIf oParameterName = AssemblyParametersConstant Then
                 'Linkingraph: documentation\LinkingGraph\DataFile.vb-LinkingGraph.cd
                 strAssemblyParameters = CStr(oData.Tables(ParametersConstant).Rows(iLoopIndex).Item(ParameterValueConstant))
             Else

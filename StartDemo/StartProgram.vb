@@ -358,7 +358,7 @@ Module StartProgram
         intResult = GetWindowsDirectory(strBuff, MAX_PATH)
 
         If intResult Then
-            intResult = InStr(strBuff, Chr(0))
+            intResult = InStr(strBuff, vbNullChar)
 
             If intResult > 0 Then
                 strBuff = Left(strBuff, intResult - 1)
@@ -377,7 +377,7 @@ Module StartProgram
         Dim strGACDir As String
 
         strWindowsDir = GetWindowsFolder()
-        strGACDir = strWindowsDir & "Assembly\"
+        strGACDir = strWindowsDir & AssemblyDirectory & "\"
 
         Return strGACDir
     End Function
