@@ -38,7 +38,7 @@ Public Class DataFileFormTests
         Return f
     End Function
 
-    ' Job 10: every value of start.dat in its field, the file list in the grid; a bad file.
+    ' Every value of start.dat in its field, the file list in the grid; a bad file.
     <Fact>
     Public Sub OpensDataFile()
         Using f As DataConfigurationForm = Opened(Folder())
@@ -84,7 +84,7 @@ Public Class DataFileFormTests
         End Using
     End Sub
 
-    ' Job 11: a new start.dat holds the defaults and an empty list.
+    ' A new start.dat holds the defaults and an empty list.
     <Fact>
     Public Sub NewDataFile()
         Dim strDir As String = Paths.NewFolder()
@@ -110,7 +110,7 @@ Public Class DataFileFormTests
         End Using
     End Sub
 
-    ' Job 12: the list of files to update, edited through the fields below the grid.
+    ' The list of files to update, edited through the fields below the grid.
     <Fact>
     Public Sub EditsFileList()
         Dim strDir As String = Folder()
@@ -177,7 +177,7 @@ Public Class DataFileFormTests
         End Using
     End Sub
 
-    ' Job 13: the class name only for a DLL, its file filter, update-all and bttSave.
+    ' The class name only for a DLL, its file filter, update-all and bttSave.
     <Fact>
     Public Sub AssemblyAndUpdateAllFields()
         Using f As DataConfigurationForm = Opened(Folder())
@@ -198,7 +198,7 @@ Public Class DataFileFormTests
         End Using
     End Sub
 
-    ' Job 14: saving needs both files in one folder; OK closes; another load asks first.
+    ' Saving needs both files in one folder; OK closes; another load asks first.
     <Fact>
     Public Sub SaveRules()
         Dim strDir As String = Folder()

@@ -27,7 +27,7 @@ Public Class FolderPickerTests
         Return oNodes.Cast(Of TreeNode)().Single(Function(n) n.Text = strText)
     End Function
 
-    ' Job 2: TestStartClass as StartDemo calls it; Vybrat picks a folder, Zrušit keeps the box.
+    ' TestStartClass as StartDemo calls it; Vybrat picks a folder, Zrušit keeps the box.
     <Fact>
     Public Sub TestDLLShowsParametersAndPicksFolder()
         Dim strShown As String = Nothing, strStart As String = Nothing, strAfterCancel As String = Nothing, strResult As String = Nothing
@@ -67,7 +67,7 @@ Public Class FolderPickerTests
         Assert.Equal(String.Empty, strShown)
     End Sub
 
-    ' Jobs 3 and 4: a folder three levels deep is preselected and returned, the dialog opens at
+    ' A folder three levels deep is preselected and returned, the dialog opens at
     ' the given place; after a drive change a typed name is created on that drive.
     <Fact>
     Public Sub SelectFolderPresetAndNewFolder()
@@ -111,7 +111,7 @@ Public Class FolderPickerTests
         Assert.Equal(New Size(224, 400), oSelect.Size)
     End Sub
 
-    ' Job 4: without CreateNewDirectory the dialog asks; Ano creates, Ne cancels.
+    ' Without CreateNewDirectory the dialog asks; Ano creates, Ne cancels.
     <Fact>
     Public Sub SelectFolderAsksBeforeCreating()
         For Each strAnswer As String In {"Yes", "No"}
@@ -130,7 +130,7 @@ Public Class FolderPickerTests
         Next
     End Sub
 
-    ' Job 5: the drives that exist, selection with its fallback, DriverChange, no drive at all.
+    ' The drives that exist, selection with its fallback, DriverChange, no drive at all.
     <Fact>
     Public Sub DriversListsStandInDrives()
         Dim oDrivers As New Drivers()
@@ -166,7 +166,7 @@ Public Class FolderPickerTests
         Assert.Equal("Nepodařilo se najít logické disky v tomto počítači!", Assert.Throws(Of Exception)(Sub() Call New Drivers().DataBind()).Message)
     End Sub
 
-    ' Job 6: the folder tree of a drive, lazy or whole, Value, DirectoryChange and the images.
+    ' The folder tree of a drive, lazy or whole, Value, DirectoryChange and the images.
     <Fact>
     Public Sub DirectoriesReadsTheDrive()
         Using f As New frmFolderSelector()

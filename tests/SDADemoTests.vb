@@ -19,7 +19,7 @@ Public Class SDADemoTests
         Return strFile
     End Function
 
-    ' Job 7: the demo info window, then the configuration form with its six tabs.
+    ' The demo info window, then the configuration form with its six tabs.
     <Fact>
     Public Sub MainShowsDemoInfoThenConfigurationForm()
         Dim intTabs As Integer = -1
@@ -33,7 +33,7 @@ Public Class SDADemoTests
         Assert.Equal(6, intTabs)
     End Sub
 
-    ' Job 8: a start.config chosen in the open dialog, another name refused, a bad file reported.
+    ' A start.config chosen in the open dialog, another name refused, a bad file reported.
     <Fact>
     Public Sub OpensConfigurationFile()
         Dim strDir As String = Paths.NewFolder()
@@ -64,7 +64,7 @@ Public Class SDADemoTests
         End Using
     End Sub
 
-    ' Job 9: a new start.config, always named so, in the folder chosen in the save dialog.
+    ' A new start.config, always named so, in the folder chosen in the save dialog.
     <Fact>
     Public Sub NewConfigurationFile()
         Dim strDir As String = Paths.NewFolder()
@@ -79,7 +79,7 @@ Public Class SDADemoTests
         End Using
     End Sub
 
-    ' Job 18: the loaded file's name in the status bar, shortened past 100 characters.
+    ' The loaded file's name in the status bar, shortened past 100 characters.
     <Fact>
     Public Sub StatusBarShowsShortenedFileName()
         Dim strDir As String = Path.Combine(Paths.NewFolder(), New String("d"c, 90) & "end")
@@ -116,7 +116,7 @@ Public Class SDADemoTests
         Next
         Assert.Equal("Don't exist configuration file!", Assert.Throws(Of Exception)(Sub() oConfig.LoadFile(strFile & ".none", False)).Message)
     End Sub
-    ' Job 16: the version and the licence from licence.txt beside the program, else the built-in terms.
+    ' The version and the licence from licence.txt beside the program, else the built-in terms.
     <Fact>
     Public Sub AboutShowsVersionAndLicence()
         Dim strLicence As String = Path.Combine(Application.StartupPath, "licence.txt")
@@ -133,7 +133,7 @@ Public Class SDADemoTests
             File.Delete(strLicence)
         End Try
     End Sub
-    ' Job 15: the shell's folder browser (its stand-in) fills the network storage box.
+    ' The shell's folder browser (its stand-in) fills the network storage box.
     <Fact>
     Public Sub FindNetworkStoragePathUsesFolderBrowser()
         Using f As DataConfigurationForm = Open()

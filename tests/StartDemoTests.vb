@@ -53,7 +53,7 @@ Public Class StartDemoTests
         Assert.True(oChild.Ended())
     End Sub
 
-    ' Job 19: without start.config, or with a start.dat that can't be read, the launcher shows
+    ' Without start.config, or with a start.dat that can't be read, the launcher shows
     ' its error and ends.
     <Fact>
     Public Sub MissingOrBadFilesShowErrorAndEnd()
@@ -71,7 +71,7 @@ Public Class StartDemoTests
         End Using
     End Sub
 
-    ' Job 21: the splash window takes the size of its picture.
+    ' The splash window takes the size of its picture.
     <Fact>
     Public Sub SplashTakesPictureSize()
         Using f As New SplashWindow()
@@ -80,7 +80,7 @@ Public Class StartDemoTests
         End Using
     End Sub
 
-    ' Job 21: with a picture beside the launcher the splash is shown, then the program starts.
+    ' With a picture beside the launcher the splash is shown, then the program starts.
     <Fact>
     Public Sub SplashThenLaunch()
         Dim strDir As String = Install("", Exe("PictureFileForSplashWindows", "splash.png"))
@@ -92,7 +92,7 @@ Public Class StartDemoTests
         End Using
     End Sub
 
-    ' Job 22: a missing storage folder; start.dat updated from the storage and read again.
+    ' A missing storage folder; start.dat updated from the storage and read again.
     <Fact>
     Public Sub UpdatesDataFileFromStorage()
         Using oChild As Child = Run(Install("/none/storage", Exe()), "")
@@ -107,7 +107,7 @@ Public Class StartDemoTests
         Assert.Equal(File.ReadAllBytes(Path.Combine(strStorage, "start.dat")), File.ReadAllBytes(Path.Combine(strDir, "start.dat")))
     End Sub
 
-    ' Job 22: the whole storage tree, a file only when newer, never start.config, start.dat or the
+    ' The whole storage tree, a file only when newer, never start.config, start.dat or the
     ' launcher itself.
     <Fact>
     Public Sub UpdatesAllFilesFromStorage()
@@ -132,7 +132,7 @@ Public Class StartDemoTests
         Assert.Equal(File.ReadAllBytes(Path.Combine(Paths.Bin, "StartDemo.exe")), File.ReadAllBytes(Path.Combine(strDir, "StartDemo.exe")))
     End Sub
 
-    ' Job 22: the listed files, copied to the folder or installed into the GAC.
+    ' The listed files, copied to the folder or installed into the GAC.
     <Fact>
     Public Sub UpdatesListedFiles()
         Dim strStorage As String = Paths.NewFolder()
@@ -147,7 +147,7 @@ Public Class StartDemoTests
         Assert.Equal("storage", File.ReadAllText(Path.Combine(strDir, "lib.txt")))
     End Sub
 
-    ' Job 23: with searching off the launcher warns, then starts the program.
+    ' With searching off the launcher warns, then starts the program.
     <Fact>
     Public Sub SearchingOffWarns()
         Using oChild As Child = Run(Install("", Exe("AlertForStopActualization", "stop")), "")
@@ -157,7 +157,7 @@ Public Class StartDemoTests
         End Using
     End Sub
 
-    ' Job 24: TestEXE gets the launcher's arguments less -c, then AssemblyParameters.
+    ' TestEXE gets the launcher's arguments less -c, then AssemblyParameters.
     <Fact>
     Public Sub LaunchesExeWithArguments()
         Using oChild As Child = Run(Install("", Exe()), "-c one two")
@@ -167,7 +167,7 @@ Public Class StartDemoTests
         End Using
     End Sub
 
-    ' Job 25: TestDLL's class is created and Start(arguments) or Start() called.
+    ' TestDLL's class is created and Start(arguments) or Start() called.
     <Fact>
     Public Sub LaunchesDllClass()
         Dim strDir As String = Install("", Exe("StartAssemblyType", 1, "StartAssembly", "TestDLL.dll", "StartingClass", "TestDLL.TestStartClass", "AssemblyParameters", ""))
@@ -217,7 +217,7 @@ Public Class StartDemoTests
         Assert.Equal(0, New CommandLineArguments("   ").ArgumentsCount)
         Assert.Equal("Invalid command line arguments!", Assert.Throws(Of Exception)(Function() New CommandLineArguments("a ""b c")).Message)
     End Sub
-    ' Job 20: the configuration window shows the values, Najít fills the box, Uložit applies them,
+    ' The configuration window shows the values, Najít fills the box, Uložit applies them,
     ' Zavřít discards them.
     <Fact>
     Public Sub ConfigurationFormSavesOrDiscards()

@@ -1,5 +1,5 @@
 Public Class TestEXETests
-    ' Job 1: the raw argument string in the window, the program ends on Zavřít.
+    ' The raw argument string in the window, the program ends on Zavřít.
     <Fact>
     Public Sub ShowsCommandLineAndEndsOnClose()
         Using oChild As New Child(Path.Combine(Paths.Bin, "TestEXE.exe"), "one ""two  three""")
