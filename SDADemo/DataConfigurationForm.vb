@@ -332,16 +332,7 @@ Public Class DataConfigurationForm
         End If
         'Vyprázdnění položek
         If bFinality = True Then
-            ' ClearUpdatingFileData sets the fields without its own guard, so the flag must be
-            ' False around it. Otherwise the per-file save button would be enabled.
-            bModifyByUser = False
-            ClearUpdatingFileData()
-            bttDeleteUpdatingFile.Enabled = False
-            bNewFile = True
-            ' -1 matches no grid row, so choosing any row afterwards, even the previous one,
-            ' counts as a change of row.
-            intActualGridRow = -1
-            bModifyByUser = True
+            StartNewUpdatingFile()
         End If
     End Sub
 
@@ -445,11 +436,7 @@ Public Class DataConfigurationForm
             intActualGridRow = dgrFiles.CurrentRowIndex
         Else
             ' With the last row gone the fields start a new entry, as after bttNewUpdatingFile.
-            bModifyByUser = False
-            ClearUpdatingFileData()
-            bNewFile = True
-            intActualGridRow = -1
-            bModifyByUser = True
+            StartNewUpdatingFile()
         End If
         ' With the last row gone there is no current row left to delete.
         bttDeleteUpdatingFile.Enabled = (oFiles.Rows.Count > 0)
@@ -916,6 +903,27 @@ Public Class DataConfigurationForm
         txtUpdatingFile.Text = String.Empty
         rbtModifyDateUpdatingFile.Checked = True
         rbtDirectory.Checked = True
+    End Sub
+
+    ' ***************************************************************************************
+    '
+    '       Jméno:              StartNewUpdatingFile
+    '
+    '       Popis:              Procedura, která vyprázdní pole souboru pro aktualizaci
+    '                           a začne v nich zadávat nový soubor
+    '
+    ' ***************************************************************************************
+    Private Sub StartNewUpdatingFile()
+        ' ClearUpdatingFileData sets the fields without its own guard, so the flag must be
+        ' False around it. Otherwise the per-file save button would be enabled.
+        bModifyByUser = False
+        ClearUpdatingFileData()
+        bttDeleteUpdatingFile.Enabled = False
+        bNewFile = True
+        ' -1 matches no grid row, so choosing any row afterwards, even the previous one,
+        ' counts as a change of row.
+        intActualGridRow = -1
+        bModifyByUser = True
     End Sub
 
     ' ***************************************************************************************
